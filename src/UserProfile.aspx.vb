@@ -155,6 +155,7 @@ Public Class UserProfile
         txt_UserEmail.Value = den.UserEmail.Trim
         txt_UserPassword.Disabled = True
         txt_UserPassword.Value = ""
+        chkResetPassword.Checked = False
 
         txt_UserMobileNo.Value = den.UserMobileNo.Trim
         cmbUserGroup.SelectedValue = den.GroupCode
@@ -229,12 +230,12 @@ Public Class UserProfile
     Protected Sub btnSearch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSearch.Click
         LoadData()
         If txtSearch1.Value.Trim.Length > 0 Then
-            txtSearch1.Focus()
+            ScriptManager1.SetFocus(txtSearch1)
         Else
             If txtSearch2.Value.Trim.Length > 0 Then
-                txtSearch2.Focus()
+                ScriptManager1.SetFocus(txtSearch2)
             Else
-                txtSearch1.Focus()
+                ScriptManager1.SetFocus(txtSearch1)
             End If
         End If
     End Sub

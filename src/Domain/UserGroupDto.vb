@@ -1,0 +1,5 @@
+Namespace Cylaza.Sysatro.CAS.Domain
+
+    Public Class UserGroupDto
+    End Class
+End Namespace
