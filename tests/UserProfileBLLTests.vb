@@ -18,9 +18,11 @@ Public Class UserProfileBLLTests
     End Function
 
     Friend Shared Function StoredPassword(ByVal userCode As Integer) As String
-        Using cn As New SqliteConnection(Configuration.ConfigurationManager.ConnectionStrings("CAS").ConnectionString)
+        Using cn As New SqliteConnection(Configuration.ConfigurationManager.ConnectionStrings("CAS").ConnectionString),
+              cmd As New SqliteCommand("SELECT UserPassword FROM UserProfile WHERE UserCode = @p0", cn)
+            cmd.Parameters.AddWithValue("@p0", userCode)
             cn.Open()
-            Return New SqliteCommand("SELECT UserPassword FROM UserProfile WHERE UserCode = " & userCode, cn).ExecuteScalar().ToString
+            Return cmd.ExecuteScalar().ToString
         End Using
     End Function
 

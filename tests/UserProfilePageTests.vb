@@ -156,7 +156,7 @@ Public Class UserProfilePageTests
     End Sub
 
     <Fact>
-    Public Sub ErrorsOfSaveAndDeleteAreShownInTheMessageArea()
+    Public Sub ASaveErrorIsShownInTheMessageArea()
         Dim page As Browser = SignedIn()
         Add(page, "Page Message")
         Add(page, "Page Message")

@@ -15,16 +15,15 @@ Namespace Cylaza.Sysatro.CAS.Core
         End Function
 
         Friend Sub Execute(ByVal Sql As String, ByVal ParamArray Values() As Object)
-            Using cmd As SqliteCommand = NewCommand(Sql, Values)
-                cmd.Connection.Open()
+            Using cmd As SqliteCommand = NewCommand(Sql, Values), cn As SqliteConnection = cmd.Connection
+                cn.Open()
                 cmd.ExecuteNonQuery()
-                cmd.Connection.Close()
             End Using
         End Sub
 
         Friend Function Query(ByVal Sql As String, ByVal Values As IList(Of Object)) As DataTable
             Dim dt As New DataTable
-            Using cmd As SqliteCommand = NewCommand(Sql, Values)
+            Using cmd As SqliteCommand = NewCommand(Sql, Values), cn As SqliteConnection = cmd.Connection
                 Call New SqliteDataAdapter(cmd).Fill(dt)
             End Using
             Return dt
