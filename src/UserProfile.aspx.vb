@@ -51,7 +51,7 @@ Public Class UserProfile
 
     Protected Overloads Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
-        If Session("UserCode").length <= 0 Then
+        If Session("UserCode") Is Nothing OrElse Session("UserCode").length <= 0 Then
             Response.Redirect("ErrorForm.aspx?Message=Session Expired." & "")
         End If
 
@@ -180,6 +180,8 @@ Public Class UserProfile
         cmbUserGroup.SelectedIndex = -1
         chk_Active.Checked = True
         TxtInit.Value = ""
+        txt_UserPassword.Disabled = False
+        chkResetPassword.Checked = False
     End Sub
 
     Protected Sub grdList_RowCommand(ByVal sender As Object, ByVal e As GridViewCommandEventArgs) Handles grdList.RowCommand
