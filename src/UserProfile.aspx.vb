@@ -52,7 +52,7 @@ Public Class UserProfile
     Protected Overloads Sub Page_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         If Session("UserCode") Is Nothing OrElse Session("UserCode").length <= 0 Then
-            Response.Redirect("ErrorForm.aspx?Message=Session Expired." & "")
+            Response.Redirect("ErrorForm.aspx?Message=Session Expired.")
         End If
 
         If Not IsPostBack Then
@@ -86,7 +86,7 @@ Public Class UserProfile
                 dto.UserMobileNo = txt_UserMobileNo.Value
                 dto.GroupCode = cmbUserGroup.SelectedValue
                 dto.Active = chk_Active.Checked
-                dto.EditDate = Today.ToString
+                dto.EditDate = Today
                 '   Calling Respective Methods--Insert or update
                 bll.Create(dto)
             Else
