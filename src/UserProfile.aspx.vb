@@ -140,27 +140,27 @@ Public Class UserProfile
     End Sub
 
     Private Sub FillForm(ByVal nId As String)
-        Dim den As New UserProfileDto
+        Dim dto As New UserProfileDto
         Dim bll As New UserProfileBLL
         Dim cr As Criteria
         cr = New Criteria
         '   Criteria
         cr.Add("UserCode", "=", nId, "")
         '   Reading Data through Business Layer
-        den = bll.Retrieve(cr)(0)
+        dto = bll.Retrieve(cr)(0)
         '   Data to Form
-        txt_UserName.Value = den.UserName.Trim
-        txt_UserShortName.Value = den.UserShortName.Trim
-        txt_UserDesignation.Value = den.UserDesigCode.Trim
-        txt_UserEmail.Value = den.UserEmail.Trim
+        txt_UserName.Value = dto.UserName.Trim
+        txt_UserShortName.Value = dto.UserShortName.Trim
+        txt_UserDesignation.Value = dto.UserDesigCode.Trim
+        txt_UserEmail.Value = dto.UserEmail.Trim
         txt_UserPassword.Disabled = True
         txt_UserPassword.Value = ""
         chkResetPassword.Checked = False
 
-        txt_UserMobileNo.Value = den.UserMobileNo.Trim
-        cmbUserGroup.SelectedValue = den.GroupCode
-        chk_Active.Checked = den.Active
-        TxtInit.Value = den.UserCode
+        txt_UserMobileNo.Value = dto.UserMobileNo.Trim
+        cmbUserGroup.SelectedValue = dto.GroupCode
+        chk_Active.Checked = dto.Active
+        TxtInit.Value = dto.UserCode
     End Sub
 
     Protected Sub btnAddNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAddNew.Click
